@@ -107,7 +107,7 @@ Public Class frmSendSMS
         Next
         cboMobileColNo.Text = RegAccess.GetKeyValue("Software\Chartered Information System\CyleTec", _
                                                     "AxSendSMSNosCol")
-        strHostName = RegAccess.GetKeyValue("Software\Chartered Information System\CyleTec", "SMSHostName")
+        strHostName = RegAccess.GetKeyValue("Software\JalviDex\CyleTec", "SMSHostName")
         If strHostName.Trim() = "" Then
             strHostName = "www.textgateway.example"
         End If

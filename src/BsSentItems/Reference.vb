@@ -5,6 +5,14 @@ Option Explicit On
 Namespace BsSentItems
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.ServiceContractAttribute([Namespace]:="http://www.textservice.example/", ConfigurationName:="BsSentItems.BSSentItemsSoap")>  _
+    Public Interface BSSentItemsSoap
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://www.textservice.example/BSSentItems", ReplyAction:="*")>  _
+        Function BSSentItems(ByVal request As DravoVo.BsSentItems.BSSentItemsRequest) As DravoVo.BsSentItems.BSSentItemsResponse
+    End Interface
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
      System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://www.textservice.example/"),  _
      System.Diagnostics.DebuggerStepThroughAttribute()>  _
     Public Class BSSentItemsRequestBody
