@@ -3,6 +3,8 @@ Imports System.Threading
 Imports Microsoft.Office.Interop
 Imports Microsoft.Win32
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs the tests' window work on one thread, as Excel does, answers each modal window the add-in
 ''' opens (message boxes, input boxes, dialogs) and gives every test a new sheet, registry, working
@@ -146,17 +148,45 @@ Public Module Ui
         Return ribbon
     End Function
 
-    ''' <summary>The login the user does before sending: host name of the test's gateway.</summary>
-    Public Sub LogIn(ByVal ribbon As Ribbon1, Optional ByVal userID As String = "demo", Optional ByVal password As String = "demo123")
+    ''' <summary>Clicks "User Login" and works the login window the ribbon opens; closes it
+    ''' after unless the work did.</summary>
+    Public Sub WithLogin(ByVal ribbon As Ribbon1, ByVal work As Action(Of frmLogin))
         Answers.Enqueue(New Action(Of Form)(Sub(f)
-                                                Dim login As frmLogin = f
-                                                login.txtHostName.Text = GatewayHost
-                                                login.txtUserID.Text = userID
-                                                login.txtPassword.Text = password
-                                                login.btnProceed.PerformClick()
+                                                work(f)
+                                                If f.Visible Then f.Close()
                                             End Sub))
         Run(Sub() ribbon.btnLogin.PerformClick())
     End Sub
+
+    ''' <summary>The login the user does before sending, at the test's gateway: Proceed opens
+    ''' the Send SMS window, which this returns.</summary>
+    Public Function LogIn(ByVal ribbon As Ribbon1, Optional ByVal userID As String = "demo", Optional ByVal password As String = "demo123") As frmSendSMS
+        WithLogin(ribbon, Sub(f) FillAndProceed(f, userID, password))
+        Return frmSensSMSInstance
+    End Function
+
+    Public Sub FillAndProceed(ByVal login As frmLogin, Optional ByVal userID As String = "demo", Optional ByVal password As String = "demo123")
+        login.txtHostName.Text = GatewayHost
+        login.txtUserID.Text = userID
+        login.txtPassword.Text = password
+        login.btnProceed.PerformClick()
+    End Sub
+
+    ''' <summary>Fills the Send SMS window's text and mobile column, clicks Submit and waits
+    ''' until the submission ends.</summary>
+    Public Sub Submit(ByVal form As frmSendSMS, ByVal text As String, Optional ByVal column As String = "B")
+        Run(Sub()
+                form.chkColHeaders.Checked = True
+                form.cboMobileColNo.Text = column
+                form.txtMsgText.Text = text
+                form.btnSubmit.PerformClick()
+                WaitFor(Function() form.btnSubmit.Enabled)
+            End Sub)
+    End Sub
+
+    Public Function Colour(ByVal cell As String) As Object
+        Return Sheet().Range(cell).Interior.ColorIndex
+    End Function
 
     Public Function Sheet() As Excel.Worksheet
         Return Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
