@@ -102,6 +102,7 @@ Public Class frmLogin
         MySR = New StreamReader(MyStr)
 
         Dim aStr As String = MySR.ReadToEnd
+        MyResp.Close()
         If aStr = "Existing Password is incorrect. Please retry" Then
             MsgBox(aStr, MsgBoxStyle.Information)
             txtOldPassword.Focus()
@@ -168,6 +169,7 @@ ErrMsg:
         MyStr = MyResp.GetResponseStream
         MySR = New StreamReader(MyStr)
         Dim aStr As String = MySR.ReadToEnd
+        MyResp.Close()
         If Not IsNumeric(aStr) Then
             MsgBox(aStr, MsgBoxStyle.Information)
             txtPassword.Focus()
@@ -228,6 +230,7 @@ ErrMsg:
         MySR = New StreamReader(MyStr)
 
         Dim aStr As String = MySR.ReadToEnd
+        MyResp.Close()
         If aStr = "1" Then
             IsDynamicSenderID = True
         End If

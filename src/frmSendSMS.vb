@@ -687,6 +687,7 @@ ErrorHandler:
         myStream = myWebResponse.GetResponseStream()
         readStream = New StreamReader(myStream)
         Dim strResponse As String = readStream.ReadToEnd
+        myWebResponse.Close()
         SubmitSMSToGateway = strResponse
 ExitHandler:
         Exit Function
