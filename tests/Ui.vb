@@ -56,7 +56,7 @@ Public Module Ui
     Public Sub WaitFor(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 30)
         Dim limit As Date = Now.AddSeconds(seconds)
         While Not done()
-            If Now > limit Then Throw New TimeoutException("gave up waiting")
+            If Now > limit Then Throw New TimeoutException("gave up waiting; shown: " & String.Join(" | ", Shown))
             Application.DoEvents()
             Thread.Sleep(20)
         End While
@@ -180,9 +180,15 @@ Public Module Ui
                 form.cboMobileColNo.Text = column
                 form.txtMsgText.Text = text
                 form.btnSubmit.PerformClick()
-                WaitFor(Function() form.btnSubmit.Enabled)
+                WaitFor(Function() Not Worker(form).IsAlive)
             End Sub)
     End Sub
+
+    ''' <summary>The Send SMS window's submit thread, or an unstarted one when none ran.</summary>
+    Public Function Worker(ByVal form As frmSendSMS) As Thread
+        Dim thread As Thread = GetType(frmSendSMS).GetField("bsThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+        Return If(thread, New Thread(Sub() Return))
+    End Function
 
     Public Function Colour(ByVal cell As String) As Object
         Return Sheet().Range(cell).Interior.ColorIndex
