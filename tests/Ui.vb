@@ -22,7 +22,6 @@ Public Module Ui
     Private invoker As Control
 
     Private Sub StartThreads()
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", IO.Path.Combine(IO.Path.GetTempPath(), "dravovo-tests-" & Guid.NewGuid().ToString("N")))
         Dim ready As New ManualResetEvent(False)
         Dim ui As New Thread(Sub()
                                  invoker = New Control()
@@ -102,7 +101,7 @@ Public Module Ui
         handled.Remove(f)
     End Sub
 
-    ''' <summary>A new start: an empty registry, a working folder holding a copy of the template
+    ''' <summary>A new start: an empty registry (test.runsettings keeps it apart from the user's), a working folder holding a copy of the template
     ''' database (strAddInPath is empty), a gateway on a free port, and Excel with a sheet of these
     ''' rows that has loaded the add-in. Returns the add-in's ribbon.</summary>
     Public Function Start(ByVal ParamArray rows()() As String) As Ribbon1
