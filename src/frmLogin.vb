@@ -64,7 +64,7 @@ Public Class frmLogin
         If chkRememberPwd.Checked Then
             SetKeyValue("Software\JalviDex\CyleTec", "BSAcPwd", strPassword)
         End If
-        Me.Hide()
+        Me.Close()
         If frmSensSMSInstance Is Nothing Then
             frmSensSMSInstance = New frmSendSMS
         End If

@@ -167,6 +167,7 @@ Public Class SendTests
         Ui.Answers.Enqueue(New Action(Of Form)(Sub(f) Ui.FillAndProceed(f)))
         Ui.Submit(frmSensSMSInstance, "Hello")
         Assert.Equal(3, Ui.Gateway.SentItems.Count)
+        Ui.Run(Sub() Assert.True(frmSensSMSInstance.btnSubmit.Enabled))
     End Sub
 
     <Fact>
