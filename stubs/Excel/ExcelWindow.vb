@@ -16,6 +16,8 @@ Public Class ExcelWindow
     Private ReadOnly RibbonBar As New ToolStrip
 
     Public Shared Sub Main(ByVal args() As String)
+        ' As Office does, an add-in's unhandled failure is shown, and Excel goes on.
+        AddHandler System.Windows.Forms.Application.ThreadException, Sub(sender, e) MessageBox.Show(e.Exception.Message, "Add-in error")
         Dim window As New ExcelWindow()
         If args.Length > 1 Then window.OpenCsv(args(1))
         If args.Length > 0 Then window.LoadAddIn(args(0))
