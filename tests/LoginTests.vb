@@ -13,6 +13,7 @@ Public Class LoginTests
                                  Ui.FillAndProceed(f)
                              End Sub)
         Assert.Equal(Ui.GatewayHost, GetKeyValue(Keys, "SMSHostName"))
+        Ui.Run(Sub() Assert.Equal(Ui.GatewayHost, frmSensSMSInstance.lnkWebsite.Text))
         Assert.Equal("demo", GetKeyValue(Keys, "BSAcID"))
         Assert.Equal("", GetKeyValue(Keys, "BSAcPwd"))
         strUserID = Nothing : strPassword = Nothing

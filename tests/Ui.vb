@@ -71,8 +71,9 @@ Public Module Ui
                 Continue Do
             End Try
             For Each f As Form In forms
-                If Not f.Modal OrElse Not f.IsHandleCreated OrElse handled.Contains(f) Then Continue For
-                handled.Add(f)
+                SyncLock handled
+                    If Not f.Modal OrElse Not f.IsHandleCreated OrElse Not handled.Add(f) Then Continue For
+                End SyncLock
                 Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 SyncLock Shown
                     Shown.Add(If(field IsNot Nothing, field.GetValue(f), f.Text))
@@ -98,7 +99,9 @@ Public Module Ui
         Else
             f.DialogResult = DialogResult.OK
         End If
-        handled.Remove(f)
+        SyncLock handled
+            handled.Remove(f)
+        End SyncLock
     End Sub
 
     ''' <summary>A new start: an empty registry (test.runsettings keeps it apart from the user's), a working folder holding a copy of the template
