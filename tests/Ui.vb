@@ -182,14 +182,14 @@ Public Module Ui
                 form.cboMobileColNo.Text = column
                 form.txtMsgText.Text = text
                 form.btnSubmit.PerformClick()
-                WaitFor(Function() Not Worker(form).IsAlive)
+                WaitFor(Function() Not Submitting(form))
             End Sub)
     End Sub
 
-    ''' <summary>The Send SMS window's submit thread, or an unstarted one when none ran.</summary>
-    Public Function Worker(ByVal form As frmSendSMS) As Thread
+    ''' <summary>Whether the Send SMS window's submit thread still runs.</summary>
+    Public Function Submitting(ByVal form As frmSendSMS) As Boolean
         Dim thread As Thread = GetType(frmSendSMS).GetField("bsThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-        Return If(thread, New Thread(Sub() Return))
+        Return thread IsNot Nothing AndAlso thread.IsAlive
     End Function
 
     Public Function Colour(ByVal cell As String) As Object

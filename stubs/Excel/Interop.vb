@@ -53,8 +53,9 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Worksheet
         Private ReadOnly app As Application
-        Private ReadOnly values As New Dictionary(Of String, Object)
-        Private ReadOnly colours As New Dictionary(Of String, Object)
+        ''' <summary>The cells' values and their Interior.ColorIndex, by "row,column".</summary>
+        Friend ReadOnly Values As New Dictionary(Of String, Object)
+        Friend ReadOnly Colours As New Dictionary(Of String, Object)
 
         ''' <summary>Raised, on any thread, when a cell's value or colour changes.</summary>
         Public Event CellChanged(ByVal row As Integer, ByVal column As Integer)
@@ -73,36 +74,22 @@ Namespace Microsoft.Office.Interop.Excel
             Return row & "," & column
         End Function
 
-        Friend Function GetValue(ByVal row As Integer, ByVal column As Integer) As Object
+        Friend Function GetCell(ByVal layer As Dictionary(Of String, Object), ByVal row As Integer, ByVal column As Integer) As Object
             Dim value As Object = Nothing
-            SyncLock values
-                values.TryGetValue(Key(row, column), value)
+            SyncLock layer
+                layer.TryGetValue(Key(row, column), value)
             End SyncLock
             Return value
         End Function
 
-        Friend Sub SetValue(ByVal row As Integer, ByVal column As Integer, ByVal value As Object)
-            SyncLock values
+        ''' <summary>Sets a cell's value or colour; an empty one is dropped.</summary>
+        Friend Sub SetCell(ByVal layer As Dictionary(Of String, Object), ByVal row As Integer, ByVal column As Integer, ByVal value As Object)
+            SyncLock layer
                 If value Is Nothing OrElse value.ToString() = "" Then
-                    values.Remove(Key(row, column))
+                    layer.Remove(Key(row, column))
                 Else
-                    values(Key(row, column)) = value
+                    layer(Key(row, column)) = value
                 End If
-            End SyncLock
-            RaiseEvent CellChanged(row, column)
-        End Sub
-
-        Friend Function GetColour(ByVal row As Integer, ByVal column As Integer) As Object
-            Dim value As Object = Nothing
-            SyncLock colours
-                colours.TryGetValue(Key(row, column), value)
-            End SyncLock
-            Return value
-        End Function
-
-        Friend Sub SetColour(ByVal row As Integer, ByVal column As Integer, ByVal value As Object)
-            SyncLock colours
-                colours(Key(row, column)) = value
             End SyncLock
             RaiseEvent CellChanged(row, column)
         End Sub
@@ -112,8 +99,8 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Dim top As Integer = Integer.MaxValue, left As Integer = Integer.MaxValue
                 Dim bottom As Integer = 0, right As Integer = 0
-                SyncLock values
-                    For Each k As String In values.Keys
+                SyncLock Values
+                    For Each k As String In Values.Keys
                         Dim parts() As String = k.Split(","c)
                         Dim r As Integer = CInt(parts(0)), c As Integer = CInt(parts(1))
                         top = Math.Min(top, r) : bottom = Math.Max(bottom, r)
@@ -222,21 +209,17 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>The top left cell's value: Nothing when empty.</summary>
         Public Property Value() As Object
             Get
-                Return sheet.GetValue(top, left)
+                Return sheet.GetCell(sheet.Values, top, left)
             End Get
             Set(ByVal v As Object)
-                For r As Integer = top To bottom
-                    For c As Integer = left To right
-                        sheet.SetValue(r, c, v)
-                    Next
-                Next
+                SetAll(sheet.Values, v)
             End Set
         End Property
 
         ''' <summary>The top left cell as it is shown.</summary>
         Public ReadOnly Property Text() As Object
             Get
-                Dim v As Object = sheet.GetValue(top, left)
+                Dim v As Object = sheet.GetCell(sheet.Values, top, left)
                 If v Is Nothing Then Return ""
                 Return v.ToString()
             End Get
@@ -248,16 +231,20 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Friend Sub SetColour(ByVal colourIndex As Object)
+        Private Sub SetAll(ByVal layer As Dictionary(Of String, Object), ByVal value As Object)
             For r As Integer = top To bottom
                 For c As Integer = left To right
-                    sheet.SetColour(r, c, colourIndex)
+                    sheet.SetCell(layer, r, c, value)
                 Next
             Next
         End Sub
 
+        Friend Sub SetColour(ByVal colourIndex As Object)
+            SetAll(sheet.Colours, colourIndex)
+        End Sub
+
         Friend Function GetColour() As Object
-            Return sheet.GetColour(top, left)
+            Return sheet.GetCell(sheet.Colours, top, left)
         End Function
     End Class
 

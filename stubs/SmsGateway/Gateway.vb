@@ -80,7 +80,6 @@ Public Class Gateway
             Console.WriteLine(line)
             Dim bytes() As Byte = Encoding.UTF8.GetBytes(reply)
             context.Response.ContentType = contentType & "; charset=utf-8"
-            context.Response.KeepAlive = False
             context.Response.ContentLength64 = bytes.Length
             context.Response.OutputStream.Write(bytes, 0, bytes.Length)
             context.Response.Close()
