@@ -92,6 +92,29 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub J6_PurchaseOnlineAndTheWebsiteLinkHandTheGatewaysPagesToTheBrowser()
+        Dim browser As String = IO.Path.Combine(IO.Path.GetTempPath(), "dravovo-browser-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(browser)
+        Dim opened As String = IO.Path.Combine(browser, "opened.txt")
+        IO.File.WriteAllText(IO.Path.Combine(browser, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & opened & "'" & vbLf)
+        Shell("chmod +x """ & IO.Path.Combine(browser, "xdg-open") & """", AppWinStyle.Hide, True)
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", browser & ":" & path)
+        Try
+            Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
+            Dim form As frmSendSMS = Ui.LogIn(ribbon)
+            Ui.WithLogin(ribbon, Sub(f) f.btnPurchaseOnline.PerformClick())
+            Ui.WaitFor(Function() IO.File.Exists(opened))
+            Ui.Run(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                       .Invoke(form.lnkWebsite, {New LinkLabelLinkClickedEventArgs(form.lnkWebsite.Links(0))}))
+            Ui.WaitFor(Function() IO.File.ReadAllLines(opened).Length = 2)
+            Assert.Equal({"http://" & Ui.GatewayHost & "/Client/PurchaseOnline.aspx", "http://" & Ui.GatewayHost}, IO.File.ReadAllLines(opened))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J7_TheSenderIDBoxShowsForAnAccountWithDynamicSenderIDs()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Dim form As frmSendSMS = Ui.LogIn(ribbon)

@@ -20,6 +20,8 @@ Public Module Ui
     Public GatewayHost As String
     Private ReadOnly handled As New HashSet(Of Form)
     Private invoker As Control
+    ''' <summary>What the work on a modal window threw; Run throws it once the window is closed.</summary>
+    Private answerFailure As Exception
 
     Private Sub StartThreads()
         Dim ready As New ManualResetEvent(False)
@@ -48,6 +50,8 @@ Public Module Ui
                                                  failure = ex
                                              End Try
                                          End Sub))
+        If failure Is Nothing Then failure = answerFailure
+        answerFailure = Nothing
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -90,7 +94,12 @@ Public Module Ui
 
     Private Sub Reply(ByVal f As Form, ByVal answer As Object)
         If TypeOf answer Is Action(Of Form) Then
-            DirectCast(answer, Action(Of Form))(f)
+            Try
+                DirectCast(answer, Action(Of Form))(f)
+            Catch ex As Exception
+                answerFailure = ex
+                f.Close()
+            End Try
         ElseIf TypeOf answer Is String Then
             f.Controls.OfType(Of TextBox)().First().Text = answer
             f.DialogResult = DialogResult.OK
