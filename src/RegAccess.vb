@@ -32,7 +32,7 @@ Module RegAccess 'This is where we can access data from the registry
             ' an unset entry from one set to empty.
             Return ""
         Finally
-            regkey.Close()
+            If regkey IsNot Nothing Then regkey.Close()
         End Try
 
     End Function
@@ -63,7 +63,7 @@ Module RegAccess 'This is where we can access data from the registry
             ' Any failure, such as denied access, is reported only as False.
             Return False
         Finally
-            regkey.Close()
+            If regkey IsNot Nothing Then regkey.Close()
         End Try
 
     End Function

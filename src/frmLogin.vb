@@ -89,7 +89,7 @@ Public Class frmLogin
         End If
 
         Me.Cursor = Cursors.WaitCursor
-        Dim strURL As String = "http://" & strHostName & "/Client/ChangePassword.aspx?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&OldPwd=" & HttpUtility.UrlEncode(txtOldPassword.Text) & "&NewPwd=" & HttpUtility.UrlEncode(txtNewPassword1.Text)
+        Dim strURL As String = "http://" & txtHostName.Text & "/Client/ChangePassword.aspx?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&OldPwd=" & HttpUtility.UrlEncode(txtOldPassword.Text) & "&NewPwd=" & HttpUtility.UrlEncode(txtNewPassword1.Text)
         Dim MyUri As Uri
         Dim MyReq As WebRequest
         Dim MyResp As WebResponse
@@ -109,6 +109,8 @@ Public Class frmLogin
         ElseIf aStr = "Password Change Successful." Then
             MsgBox(aStr, MsgBoxStyle.Information)
             txtPassword.Text = ""
+            strPassword = txtNewPassword1.Text
+            If chkRememberPwd.Checked Then SetKeyValue("Software\JalviDex\CyleTec", "BSAcPwd", strPassword)
         Else
             MsgBox("Request Failed", MsgBoxStyle.Information)
         End If
@@ -157,7 +159,7 @@ ErrMsg:
 
         Me.Cursor = Cursors.WaitCursor
 
-        Dim strURL As String = "http://" & strHostName & "/sms.aspx?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&Pwd=" & HttpUtility.UrlEncode(txtPassword.Text)
+        Dim strURL As String = "http://" & txtHostName.Text & "/sms.aspx?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&Pwd=" & HttpUtility.UrlEncode(txtPassword.Text)
         Dim MyUri As Uri
         Dim MyReq As WebRequest
         Dim MyResp As WebResponse
@@ -199,7 +201,7 @@ ErrMsg:
 
 #Region " Purchase online button and picturebox coding."
     Private Sub btnPurchaseOnline_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPurchaseOnline.Click
-        Process.Start("http://" & strHostName & "/Client/PurchaseOnline.aspx")
+        Process.Start("http://" & txtHostName.Text & "/Client/PurchaseOnline.aspx")
     End Sub
     Private Sub picLogo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picLogo.Click
         Process.Start("http://" & strHostName)

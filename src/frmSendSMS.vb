@@ -193,6 +193,7 @@ ErrorHandler:
     End Function
 
     Private Sub lstColList_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstColList.MouseDoubleClick
+        If lstColList.SelectedItem Is Nothing Then Exit Sub
         txtMsgText.SelectedText = "_#" + lstColList.SelectedItem.ToString.Split("-")(0).Trim + "#_"
         txtMsgText.Focus()
     End Sub
@@ -205,6 +206,7 @@ ErrorHandler:
         Dim intEndIndex As Integer
 
         intColCount = 0
+        blnWrongColRefDetected = False
 
         For i = 0 To txtMsgText.Text.Length - 1
             intStartIndex = txtMsgText.Text.IndexOf("_#", i)
@@ -216,6 +218,7 @@ ErrorHandler:
                     ColsRefsInMsgText(intColCount) = txtMsgText.Text.Substring(intStartIndex, intEndIndex - intStartIndex + 2)
                 Else
                     intColCount -= 1
+                    Exit For
                 End If
                 i = intEndIndex + 1
             Else
@@ -460,7 +463,7 @@ ErrorHandler:
                     If blnWrongColRefDetected And blnIgnoreWrongColRef = False Then
                         If MsgBox("Wrong Column Reference Detected, Continue with Submit?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical) = MsgBoxResult.No Then
                             Me.Cursor = Cursors.Default
-                            Exit Sub
+                            Exit For
                         Else
                             blnIgnoreWrongColRef = True
                         End If
@@ -564,7 +567,7 @@ ErrorHandler:
                 If strGatewayResponse.Contains("Scheduled Successfully") Then
                     blnMessageScheduled = True
                 Else
-                    lblProcessStatus.Text = "Server Response: " & strGatewayResponse
+                    SetControlPropertyValue(lblProcessStatus, "Text", "Server Response: " & strGatewayResponse)
                     Exit For
                 End If
             End If
@@ -743,6 +746,7 @@ ErrorHandler:
     Private Sub btnSaveTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveTemplate.Click
         On Error GoTo ErrorHandler
         Dim strName As String = InputBox("Template Name", "Add Template", cboTemplate.Text)
+        If strName = "" Then Exit Sub
 
         If cnTemplateDB.State = ConnectionState.Closed Then
             cnTemplateDB.Open()
@@ -807,6 +811,7 @@ ErrorHandler:
 
     Private Sub btnTotalNumbers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTotalNumbers.Click
         On Error GoTo ErrorHandler
+        If bsThread IsNot Nothing AndAlso bsThread.IsAlive Then Exit Sub
         Dim objRange As Excel.Range
         If Not String.IsNullOrEmpty(cboMobileColNo.Text.ToString) Then
             Me.Cursor = Cursors.WaitCursor

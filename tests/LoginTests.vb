@@ -34,24 +34,24 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J4_CheckBalanceShowsTheGatewaysAnswer()
+    Public Sub J4_CheckBalanceAtTheTypedHostShowsTheGatewaysAnswer()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
-        Ui.LogIn(ribbon)
         Ui.WithLogin(ribbon, Sub(f)
+                                 Ui.Fill(f)
                                  f.btnCheckBalance.PerformClick()
                                  f.txtPassword.Text = "wrong"
                                  f.btnCheckBalance.PerformClick()
                                  f.txtPassword.Text = ""
                                  f.btnCheckBalance.PerformClick()
                              End Sub)
-        Assert.Equal({"Your SMS Balance is : 500", "Authentication Failed", "Please provide UserID and Password"}, Ui.Shown.Skip(2).ToArray())
+        Assert.Equal({"Your SMS Balance is : 500", "Authentication Failed", "Please provide UserID and Password"}, Ui.Shown.Skip(1).ToArray())
     End Sub
 
     <Fact>
-    Public Sub J5_ChangePassword_AtTheGatewayAndItsRefusals()
+    Public Sub J5_ChangePassword_AtTheTypedHostAndItsRefusals()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
-        Ui.LogIn(ribbon)
         Ui.WithLogin(ribbon, Sub(f)
+                                 Ui.Fill(f)
                                  f.btnChangePassword.PerformClick()
                                  Assert.True(f.frChangePasswrod.Visible)
                                  Assert.Equal("demo123", f.txtOldPassword.Text)
@@ -71,7 +71,7 @@ Public Class LoginTests
                                  f.btnChangePassword.PerformClick()
                              End Sub)
         Assert.Equal({"New Password and Confirm New Password must match", "Password Change Successful.", _
-                      "Existing Password is incorrect. Please retry", "Please specify UserID"}, Ui.Shown.Skip(2).ToArray())
+                      "Existing Password is incorrect. Please retry", "Please specify UserID"}, Ui.Shown.Skip(1).ToArray())
         Assert.Equal("new1", Ui.Gateway.Accounts("demo").Password)
     End Sub
 

@@ -103,7 +103,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J11_APlaceholderNamingNoColumnAsksWhetherToGoOn()
+    Public Sub J11_APlaceholderNamingNoColumnAsksWhetherToGoOn_AnUnclosedOneStaysText()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Answers.Enqueue(DialogResult.No)
         Ui.Run(Sub()
@@ -112,6 +112,16 @@ Public Class SendTests
                    form.btnPreview.PerformClick()
                End Sub)
         Assert.Equal("Wrong Column Reference Detected, Continue with Preview?", Ui.Shown.Last())
+        Dim text As String = Nothing
+        Ui.Answers.Enqueue(New Action(Of Form)(Sub(f)
+                                                   text = CType(f, frmPreviewSMS).dgvSMS.Rows(0).Cells(2).Value
+                                                   f.Close()
+                                               End Sub))
+        Ui.Run(Sub()
+                   form.txtMsgText.Text = "Hi _#A"
+                   form.btnPreview.PerformClick()
+               End Sub)
+        Assert.Equal("Hi _#A", text)
     End Sub
 
     <Fact>

@@ -39,17 +39,19 @@ Public Module Ui
         poller.Start()
     End Sub
 
-    ''' <summary>Runs the test's steps on the window thread; what they throw reaches the test.</summary>
+    ''' <summary>Runs the test's steps on the window thread; what they throw reaches the test, and
+    ''' steps still running after two minutes fail it.</summary>
     Public Sub Run(ByVal steps As Action)
         If invoker Is Nothing Then StartThreads()
         Dim failure As Exception = Nothing
-        invoker.Invoke(New MethodInvoker(Sub()
-                                             Try
-                                                 steps()
-                                             Catch ex As Exception
-                                                 failure = ex
-                                             End Try
-                                         End Sub))
+        Dim running = invoker.BeginInvoke(New MethodInvoker(Sub()
+                                                                Try
+                                                                    steps()
+                                                                Catch ex As Exception
+                                                                    failure = ex
+                                                                End Try
+                                                            End Sub))
+        If Not running.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("the window thread still works on the steps")
         If failure Is Nothing Then failure = answerFailure
         answerFailure = Nothing
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
@@ -177,10 +179,15 @@ Public Module Ui
     End Function
 
     Public Sub FillAndProceed(ByVal login As frmLogin, Optional ByVal userID As String = "demo", Optional ByVal password As String = "demo123")
+        Fill(login, userID, password)
+        login.btnProceed.PerformClick()
+    End Sub
+
+    ''' <summary>Types the test gateway's host, the user ID and the password into the login window.</summary>
+    Public Sub Fill(ByVal login As frmLogin, Optional ByVal userID As String = "demo", Optional ByVal password As String = "demo123")
         login.txtHostName.Text = GatewayHost
         login.txtUserID.Text = userID
         login.txtPassword.Text = password
-        login.btnProceed.PerformClick()
     End Sub
 
     ''' <summary>Fills the Send SMS window's text and mobile column, clicks Submit and waits
