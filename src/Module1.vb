@@ -8,7 +8,7 @@ Module Module1
     Public strUserID As String
     Public strPassword As String
     Public frmLoginInstance As frmLogin
-    Public frmSensSMSInstance As frmSendSMS
+    Public frmSendSMSInstance As frmSendSMS
     ''' <summary>
     ''' Read once when this module is first used; an empty string if the entry is not set.
     ''' </summary>

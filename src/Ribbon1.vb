@@ -119,12 +119,12 @@ Public Class Ribbon1
     ''' The send form is modeless and kept for reuse, so Excel stays usable while it is open.
     ''' </summary>
     Private Sub btnSendSMS_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles btnSendSMS.Click
-        If frmSensSMSInstance Is Nothing Then
-            frmSensSMSInstance = New frmSendSMS
+        If frmSendSMSInstance Is Nothing Then
+            frmSendSMSInstance = New frmSendSMS
         End If
         ' BringToFront raises the form if it is already shown behind other windows.
-        frmSensSMSInstance.Show()
-        frmSensSMSInstance.BringToFront()
+        frmSendSMSInstance.Show()
+        frmSendSMSInstance.BringToFront()
 
     End Sub
 

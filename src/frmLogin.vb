@@ -65,11 +65,11 @@ Public Class frmLogin
             SetKeyValue("Software\JalviDex\CyleTec", "BSAcPwd", strPassword)
         End If
         Me.Close()
-        If frmSensSMSInstance Is Nothing Then
-            frmSensSMSInstance = New frmSendSMS
+        If frmSendSMSInstance Is Nothing Then
+            frmSendSMSInstance = New frmSendSMS
         End If
-        frmSensSMSInstance.Show()
-        frmSensSMSInstance.BringToFront()
+        frmSendSMSInstance.Show()
+        frmSendSMSInstance.BringToFront()
     End Sub
     Private Sub chkRememberUserID_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRememberUserID.CheckedChanged
         SetKeyValue("Software\JalviDex\CyleTec", "AxSendSMSRemID", CStr(Convert.ToByte(chkRememberUserID.Checked)))

@@ -61,7 +61,7 @@ Public Class frmSendSMS
     End Sub
 
     Private Sub frmSendSMS_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        frmSensSMSInstance = Nothing
+        frmSendSMSInstance = Nothing
     End Sub
 
     Private Sub frmSendSMS_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp

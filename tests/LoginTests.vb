@@ -13,7 +13,7 @@ Public Class LoginTests
                                  Ui.FillAndProceed(f)
                              End Sub)
         Assert.Equal(Ui.GatewayHost, GetKeyValue(Keys, "SMSHostName"))
-        Ui.Run(Sub() Assert.Equal(Ui.GatewayHost, frmSensSMSInstance.lnkWebsite.Text))
+        Ui.Run(Sub() Assert.Equal(Ui.GatewayHost, frmSendSMSInstance.lnkWebsite.Text))
         Assert.Equal("demo", GetKeyValue(Keys, "BSAcID"))
         Assert.Equal("", GetKeyValue(Keys, "BSAcPwd"))
         strUserID = Nothing : strPassword = Nothing
@@ -30,7 +30,7 @@ Public Class LoginTests
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Ui.WithLogin(ribbon, Sub(f) f.btnProceed.PerformClick())
         Assert.Equal("Please provide sms website name on which you have account", Ui.Shown.Last())
-        Assert.Null(frmSensSMSInstance)
+        Assert.Null(frmSendSMSInstance)
     End Sub
 
     <Fact>

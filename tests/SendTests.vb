@@ -175,9 +175,9 @@ Public Class SendTests
         Dim ribbon As Ribbon1 = Ui.Start(Contacts)
         Ui.Run(Sub() ribbon.btnSendSMS.PerformClick())
         Ui.Answers.Enqueue(New Action(Of Form)(Sub(f) Ui.FillAndProceed(f)))
-        Ui.Submit(frmSensSMSInstance, "Hello")
+        Ui.Submit(frmSendSMSInstance, "Hello")
         Assert.Equal(3, Ui.Gateway.SentItems.Count)
-        Ui.Run(Sub() Assert.True(frmSensSMSInstance.btnSubmit.Enabled))
+        Ui.Run(Sub() Assert.True(frmSendSMSInstance.btnSubmit.Enabled))
     End Sub
 
     <Fact>
@@ -231,7 +231,7 @@ Public Class SendTests
                    Assert.False(form.Visible)
                    form.Dispose()
                    ribbon.btnSendSMS.PerformClick()
-                   form = frmSensSMSInstance
+                   form = frmSendSMSInstance
                    Assert.True(form.chkColHeaders.Checked)
                    Assert.Equal("B", form.cboMobileColNo.Text)
                    Assert.True(form.chkAppendSignature.Checked)

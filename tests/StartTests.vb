@@ -18,10 +18,10 @@ Public Class StartTests
         Assert.Same(logins(0), logins(1))
         Ui.Run(Sub()
                    ribbon.btnSendSMS.PerformClick()
-                   Dim first As frmSendSMS = frmSensSMSInstance
+                   Dim first As frmSendSMS = frmSendSMSInstance
                    first.Hide()
                    ribbon.btnSendSMS.PerformClick()
-                   Assert.Same(first, frmSensSMSInstance)
+                   Assert.Same(first, frmSendSMSInstance)
                    Assert.True(first.Visible)
                    Assert.False(first.Modal)
                End Sub)

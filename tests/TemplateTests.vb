@@ -10,7 +10,7 @@ Public Class TemplateTests
                    Assert.Equal("Template Added Successfully.", form.lblProcessStatus.Text)
                    form.Dispose()
                    ribbon.btnSendSMS.PerformClick()
-                   form = frmSensSMSInstance
+                   form = frmSendSMSInstance
                    Assert.Equal({"Greeting"}, form.cboTemplate.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray())
                    form.btnClearText.PerformClick()
                    Assert.Equal("", form.txtMsgText.Text)

@@ -125,7 +125,7 @@ Public Module Ui
                     f.Dispose()
                 Next
                 DravoVo.Module1.strHostName = Nothing : DravoVo.Module1.strUserID = Nothing : DravoVo.Module1.strPassword = Nothing
-                DravoVo.Module1.frmLoginInstance = Nothing : DravoVo.Module1.frmSensSMSInstance = Nothing
+                DravoVo.Module1.frmLoginInstance = Nothing : DravoVo.Module1.frmSendSMSInstance = Nothing
                 For Each key As String In {"Software\JalviDex", "Software\Chartered Information System"}
                     Registry.CurrentUser.DeleteSubKeyTree(key, False)
                 Next
@@ -175,7 +175,7 @@ Public Module Ui
     ''' the Send SMS window, which this returns.</summary>
     Public Function LogIn(ByVal ribbon As Ribbon1, Optional ByVal userID As String = "demo", Optional ByVal password As String = "demo123") As frmSendSMS
         WithLogin(ribbon, Sub(f) FillAndProceed(f, userID, password))
-        Return frmSensSMSInstance
+        Return frmSendSMSInstance
     End Function
 
     Public Sub FillAndProceed(ByVal login As frmLogin, Optional ByVal userID As String = "demo", Optional ByVal password As String = "demo123")
