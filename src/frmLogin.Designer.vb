@@ -35,7 +35,7 @@ Partial Class frmLogin
         Me.btnProceed = New System.Windows.Forms.Button
         Me.txtUserID = New System.Windows.Forms.TextBox
         Me.Label2 = New System.Windows.Forms.Label
-        Me.frChangePasswrod = New System.Windows.Forms.GroupBox
+        Me.frChangePassword = New System.Windows.Forms.GroupBox
         Me.btnCancel2 = New System.Windows.Forms.Button
         Me.txtNewPassword2 = New System.Windows.Forms.TextBox
         Me.Label5 = New System.Windows.Forms.Label
@@ -55,7 +55,7 @@ Partial Class frmLogin
         Me.pnlMain.SuspendLayout()
         Me.pnlContent.SuspendLayout()
         Me.frLogin.SuspendLayout()
-        Me.frChangePasswrod.SuspendLayout()
+        Me.frChangePassword.SuspendLayout()
         Me.pnlLogo.SuspendLayout()
         CType(Me.picLogo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -74,7 +74,7 @@ Partial Class frmLogin
         '
         Me.pnlContent.BackColor = System.Drawing.SystemColors.Control
         Me.pnlContent.Controls.Add(Me.frLogin)
-        Me.pnlContent.Controls.Add(Me.frChangePasswrod)
+        Me.pnlContent.Controls.Add(Me.frChangePassword)
         Me.pnlContent.Controls.Add(Me.txtHostName)
         Me.pnlContent.Controls.Add(Me.Label6)
         Me.pnlContent.Controls.Add(Me.btnPurchaseOnline)
@@ -198,22 +198,22 @@ Partial Class frmLogin
         Me.Label2.Text = "&User ID"
         Me.ToolTip1.SetToolTip(Me.Label2, "User ID")
         '
-        'frChangePasswrod
+        'frChangePassword
         '
-        Me.frChangePasswrod.Controls.Add(Me.btnCancel2)
-        Me.frChangePasswrod.Controls.Add(Me.txtNewPassword2)
-        Me.frChangePasswrod.Controls.Add(Me.Label5)
-        Me.frChangePasswrod.Controls.Add(Me.txtNewPassword1)
-        Me.frChangePasswrod.Controls.Add(Me.Label3)
-        Me.frChangePasswrod.Controls.Add(Me.btnSubmitPwdChange)
-        Me.frChangePasswrod.Controls.Add(Me.txtOldPassword)
-        Me.frChangePasswrod.Controls.Add(Me.Label4)
-        Me.frChangePasswrod.Location = New System.Drawing.Point(27, 28)
-        Me.frChangePasswrod.Name = "frChangePasswrod"
-        Me.frChangePasswrod.Size = New System.Drawing.Size(408, 136)
-        Me.frChangePasswrod.TabIndex = 31
-        Me.frChangePasswrod.TabStop = False
-        Me.frChangePasswrod.Visible = False
+        Me.frChangePassword.Controls.Add(Me.btnCancel2)
+        Me.frChangePassword.Controls.Add(Me.txtNewPassword2)
+        Me.frChangePassword.Controls.Add(Me.Label5)
+        Me.frChangePassword.Controls.Add(Me.txtNewPassword1)
+        Me.frChangePassword.Controls.Add(Me.Label3)
+        Me.frChangePassword.Controls.Add(Me.btnSubmitPwdChange)
+        Me.frChangePassword.Controls.Add(Me.txtOldPassword)
+        Me.frChangePassword.Controls.Add(Me.Label4)
+        Me.frChangePassword.Location = New System.Drawing.Point(27, 28)
+        Me.frChangePassword.Name = "frChangePassword"
+        Me.frChangePassword.Size = New System.Drawing.Size(408, 136)
+        Me.frChangePassword.TabIndex = 31
+        Me.frChangePassword.TabStop = False
+        Me.frChangePassword.Visible = False
         '
         'btnCancel2
         '
@@ -413,8 +413,8 @@ Partial Class frmLogin
         Me.pnlContent.PerformLayout()
         Me.frLogin.ResumeLayout(False)
         Me.frLogin.PerformLayout()
-        Me.frChangePasswrod.ResumeLayout(False)
-        Me.frChangePasswrod.PerformLayout()
+        Me.frChangePassword.ResumeLayout(False)
+        Me.frChangePassword.PerformLayout()
         Me.pnlLogo.ResumeLayout(False)
         CType(Me.picLogo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
@@ -436,7 +436,7 @@ Partial Class frmLogin
     Friend WithEvents txtUserID As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents btnCancel1 As System.Windows.Forms.Button
-    Friend WithEvents frChangePasswrod As System.Windows.Forms.GroupBox
+    Friend WithEvents frChangePassword As System.Windows.Forms.GroupBox
     Friend WithEvents btnCancel2 As System.Windows.Forms.Button
     Friend WithEvents txtNewPassword2 As System.Windows.Forms.TextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label

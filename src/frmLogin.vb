@@ -41,7 +41,7 @@ Public Class frmLogin
             Exit Sub
         End If
         frLogin.Visible = False
-        frChangePasswrod.Visible = True
+        frChangePassword.Visible = True
         txtOldPassword.Text = txtPassword.Text
     End Sub
     Private Sub btnCancel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel1.Click
@@ -114,7 +114,7 @@ Public Class frmLogin
         Else
             MsgBox("Request Failed", MsgBoxStyle.Information)
         End If
-        frChangePasswrod.Visible = False
+        frChangePassword.Visible = False
         frLogin.Visible = True
 
 ExitFunc:
@@ -126,7 +126,7 @@ ErrMsg:
         Resume ExitFunc
     End Sub
     Private Sub btnCancel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel2.Click
-        frChangePasswrod.Visible = False
+        frChangePassword.Visible = False
         frLogin.Visible = True
     End Sub
     Private Sub txtNewPassword1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNewPassword1.GotFocus
@@ -210,7 +210,7 @@ ErrMsg:
 #End Region
 
 #Region " Dispose matter."
-    Private Sub btnGetLog_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnProceed.Disposed
+    Private Sub btnProceed_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnProceed.Disposed
         frmLoginInstance = Nothing
     End Sub
 #End Region

@@ -53,7 +53,7 @@ Public Class LoginTests
         Ui.WithLogin(ribbon, Sub(f)
                                  Ui.Fill(f)
                                  f.btnChangePassword.PerformClick()
-                                 Assert.True(f.frChangePasswrod.Visible)
+                                 Assert.True(f.frChangePassword.Visible)
                                  Assert.Equal("demo123", f.txtOldPassword.Text)
                                  f.txtNewPassword1.Text = "new1" : f.txtNewPassword2.Text = "new2"
                                  f.btnSubmitPwdChange.PerformClick()
