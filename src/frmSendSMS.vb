@@ -274,7 +274,7 @@ ErrorHandler:
     End Sub
 
     Private Sub txtMsgText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMsgText.TextChanged
-        Dim intUniCharFound As Boolean
+        Dim blnUniCharFound As Boolean
         Dim intCharLeft As Integer
         On Error GoTo ErrorHandler
         Dim intMsgLen As Integer
@@ -283,7 +283,7 @@ ErrorHandler:
 
         For i = 0 To txtMsgText.Text.Length - 1
             If txtMsgText.Text.Substring(i, 1) > Chr(127) Then
-                intUniCharFound = True
+                blnUniCharFound = True
                 Exit For
             End If
         Next
@@ -294,13 +294,13 @@ ErrorHandler:
         If chkAppendSignature.Checked Then
             For i = 0 To txtSignature.Text.Length - 1
                 If txtSignature.Text.Substring(i, 1) > Chr(127) Then
-                    intUniCharFound = True
+                    blnUniCharFound = True
                     Exit For
                 End If
             Next
             intMsgLen += txtSignature.Text.Length
         End If
-        If intUniCharFound Then
+        If blnUniCharFound Then
             intSMSCount = CalcNoOfSMSSegment(intMsgLen, UniCharSingleSMSLen, UniCharSMSSegmentLen, intCharLeft)
 
             lblNoOfSMS.Text = Str(intSMSCount) + " SMS (" + Str(intCharLeft) + " characters left)" + " :: Total Unicode characters: " + Str(intMsgLen)
@@ -435,14 +435,14 @@ ErrorHandler:
     Private Sub DoDistinctSMS()
 
         Dim strMobileNo As String
-        Dim strRow As Integer
+        Dim intRow As Integer
 
-        For strRow = intNosColStartRow To intNosColEndRow
+        For intRow = intNosColStartRow To intNosColEndRow
             If blnWorking = False Then
                 Exit For
             End If
 
-            strMobileNo = SmsActiveSheet.Cells(strRow, intMobileNoColNo).value
+            strMobileNo = SmsActiveSheet.Cells(intRow, intMobileNoColNo).value
 
             strMobileNo = Replace(strMobileNo, " ", "")
             If strMobileNo <> "" Then
@@ -454,12 +454,12 @@ ErrorHandler:
                 End If
 
                 If Len(strMobileNo) <> 12 Then
-                    SmsActiveSheet.Range(strMobileColNo & strRow.ToString).Interior.ColorIndex = 3
+                    SmsActiveSheet.Range(strMobileColNo & intRow.ToString).Interior.ColorIndex = 3
                 ElseIf Strings.Left(strMobileNo, 2) <> "91" Then
-                    SmsActiveSheet.Range(strMobileColNo & strRow.ToString).Interior.ColorIndex = 3
+                    SmsActiveSheet.Range(strMobileColNo & intRow.ToString).Interior.ColorIndex = 3
                 Else
                     intValidNosCount += 1
-                    strSMSText = ConstructMsgText(strRow)
+                    strSMSText = ConstructMsgText(intRow)
                     If blnWrongColRefDetected And blnIgnoreWrongColRef = False Then
                         If MsgBox("Wrong Column Reference Detected, Continue with Submit?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical) = MsgBoxResult.No Then
                             Me.Cursor = Cursors.Default
@@ -473,7 +473,7 @@ ErrorHandler:
                         strSMSText &= txtSignature.Text
                     End If
 
-                    Me.SetControlPropertyValue(lblProcessStatus, "Text", "Submitting Row: " & strRow.ToString & " - " & strMobileNo & " - " & strSMSText)
+                    Me.SetControlPropertyValue(lblProcessStatus, "Text", "Submitting Row: " & intRow.ToString & " - " & strMobileNo & " - " & strSMSText)
                     If chkSchedule.Checked Then
                         strGatewayResponse = SubmitSMSToGateway(strMobileNo, strSMSText, dtScheduleTime.Text)
                     Else
@@ -481,21 +481,21 @@ ErrorHandler:
                     End If
 
                     If strGatewayResponse.Contains("Message Submitted") Then
-                        SmsActiveSheet.Range(strMobileColNo & strRow.ToString).Interior.ColorIndex = 4
+                        SmsActiveSheet.Range(strMobileColNo & intRow.ToString).Interior.ColorIndex = 4
                         intSubmitNosCount += 1
                     Else
                         If strGatewayResponse.Contains("Scheduled Successfully") Then
-                            SmsActiveSheet.Range(strMobileColNo & strRow.ToString).Interior.ColorIndex = 4
+                            SmsActiveSheet.Range(strMobileColNo & intRow.ToString).Interior.ColorIndex = 4
                             intSubmitNosCount += 1
                         Else
 
-                            If (MsgBox("Could not submitt message to '" & strMobileNo & "' in row no. " & strRow.ToString & vbCrLf & "Server Response: " & strGatewayResponse & vbCrLf & " Continue with next?", MsgBoxStyle.YesNo)) = MsgBoxResult.No Then
-                                SetControlPropertyValue(lblErrorMsg, "Text", "Error submitting Msg at Row: " & strRow.ToString & vbCrLf & "  Server Response: " & strGatewayResponse)
+                            If (MsgBox("Could not submitt message to '" & strMobileNo & "' in row no. " & intRow.ToString & vbCrLf & "Server Response: " & strGatewayResponse & vbCrLf & " Continue with next?", MsgBoxStyle.YesNo)) = MsgBoxResult.No Then
+                                SetControlPropertyValue(lblErrorMsg, "Text", "Error submitting Msg at Row: " & intRow.ToString & vbCrLf & "  Server Response: " & strGatewayResponse)
                                 Exit For
                             End If
                         End If
                     End If
-                    SmsActiveSheet.Application.Goto(SmsActiveSheet.Cells(strRow + 1, 1))
+                    SmsActiveSheet.Application.Goto(SmsActiveSheet.Cells(intRow + 1, 1))
                     SetControlPropertyValue(ProgressBar1, "Value", intSubmitNosCount)
                 End If
             End If
@@ -617,10 +617,10 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         Dim strMobileNo As String
         Dim intNosCount As Integer = 0
-        Dim strRow As Integer
+        Dim intRow As Integer
 
-        For strRow = intNosColStartRow To intNosColEndRow
-            strMobileNo = SmsActiveSheet.Cells(strRow, intMobileNoColNo).value
+        For intRow = intNosColStartRow To intNosColEndRow
+            strMobileNo = SmsActiveSheet.Cells(intRow, intMobileNoColNo).value
 
             strMobileNo = Replace(strMobileNo, " ", "")
             If strMobileNo <> "" Then
@@ -631,9 +631,9 @@ ErrorHandler:
                     strMobileNo = "91" + strMobileNo
                 End If
                 If Len(strMobileNo) <> 12 Then
-                    SmsActiveSheet.Range(cboMobileColNo.Text & strRow.ToString).Interior.ColorIndex = 3
+                    SmsActiveSheet.Range(cboMobileColNo.Text & intRow.ToString).Interior.ColorIndex = 3
                 ElseIf Strings.Left(strMobileNo, 2) <> "91" Then
-                    SmsActiveSheet.Range(cboMobileColNo.Text & strRow.ToString).Interior.ColorIndex = 3
+                    SmsActiveSheet.Range(cboMobileColNo.Text & intRow.ToString).Interior.ColorIndex = 3
                 Else
                     intValidNosCount += 1
                     If intBulkNosCount(intNosCount) >= intMaxNosInSingleSubmit Then
@@ -645,7 +645,7 @@ ErrorHandler:
                         intBulkNosCount(intNosCount) = 0
                     End If
 
-                    intBulkValidNosRowIndex(intBulkNosCount(intNosCount), intNosCount) = strRow
+                    intBulkValidNosRowIndex(intBulkNosCount(intNosCount), intNosCount) = intRow
 
                     If intBulkNosCount(intNosCount) = 0 Then
                         strBulkNos(intNosCount) = strMobileNo
@@ -859,7 +859,7 @@ ErrorHandler:
         Dim BulkSMSPrev As New frmPreviewSMS
         Dim strMobileNo As String
         Dim strSMSText As String
-        Dim strRow As Integer
+        Dim intRow As Integer
         Dim objRange As Excel.Range
 
         Me.Cursor = Cursors.WaitCursor
@@ -887,8 +887,8 @@ ErrorHandler:
 
         intValidNosCount = 0
 
-        For strRow = intNosColStartRow To intNosColEndRow
-            strMobileNo = SmsActiveSheet.Cells(strRow, intMobileNoColNo).value
+        For intRow = intNosColStartRow To intNosColEndRow
+            strMobileNo = SmsActiveSheet.Cells(intRow, intMobileNoColNo).value
 
             strMobileNo = Replace(strMobileNo, " ", "")
             If strMobileNo <> "" Then
@@ -900,13 +900,13 @@ ErrorHandler:
                 End If
 
                 If Len(strMobileNo) <> 12 Then
-                    SmsActiveSheet.Range(cboMobileColNo.Text & strRow.ToString).Interior.ColorIndex = 3
+                    SmsActiveSheet.Range(cboMobileColNo.Text & intRow.ToString).Interior.ColorIndex = 3
                 ElseIf Strings.Left(strMobileNo, 2) <> "91" Then
-                    SmsActiveSheet.Range(cboMobileColNo.Text & strRow.ToString).Interior.ColorIndex = 3
+                    SmsActiveSheet.Range(cboMobileColNo.Text & intRow.ToString).Interior.ColorIndex = 3
                 Else
                     intValidNosCount += 1
 
-                    strSMSText = ConstructMsgText(strRow)
+                    strSMSText = ConstructMsgText(intRow)
                     If blnWrongColRefDetected And blnIgnoreWrongColRef = False Then
                         If MsgBox("Wrong Column Reference Detected, Continue with Preview?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical) = MsgBoxResult.No Then
                             Me.Cursor = Cursors.Default
