@@ -346,7 +346,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         Dim objLogin As frmLogin
         Dim objRange As Excel.Range
-        If Not String.IsNullOrEmpty(cboMobileColNo.Text.ToString) Then
+        If Not String.IsNullOrEmpty(cboMobileColNo.Text) Then
             lblProcessStatus.Text = "Preparing for Message Submit..."
 
             If strUserID = "" Or strPassword = "" Or strHostName = "" Then
@@ -813,7 +813,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         If bsThread IsNot Nothing AndAlso bsThread.IsAlive Then Exit Sub
         Dim objRange As Excel.Range
-        If Not String.IsNullOrEmpty(cboMobileColNo.Text.ToString) Then
+        If Not String.IsNullOrEmpty(cboMobileColNo.Text) Then
             Me.Cursor = Cursors.WaitCursor
 
             intMobileNoColNo = XlColStrToNum(cboMobileColNo.Text)
