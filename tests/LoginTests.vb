@@ -5,7 +5,7 @@ Public Class LoginTests
     Private Const Keys As String = "Software\JalviDex\CyleTec"
 
     <Fact>
-    Public Sub J3_ProceedRemembersTicked_ReopeningFillsThemIn()
+    Public Sub ProceedRemembersTicked_ReopeningFillsThemIn()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Ui.WithLogin(ribbon, Sub(f)
                                  f.chkRememberUserID.Checked = True
@@ -26,7 +26,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J3_ProceedWithoutHostNameAsksForIt()
+    Public Sub ProceedWithoutHostNameAsksForIt()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Ui.WithLogin(ribbon, Sub(f) f.btnProceed.PerformClick())
         Assert.Equal("Please provide sms website name on which you have account", Ui.Shown.Last())
@@ -34,7 +34,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J4_CheckBalanceAtTheTypedHostShowsTheGatewaysAnswer()
+    Public Sub CheckBalanceAtTheTypedHostShowsTheGatewaysAnswer()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Ui.WithLogin(ribbon, Sub(f)
                                  Ui.Fill(f)
@@ -48,7 +48,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J5_ChangePassword_AtTheTypedHostAndItsRefusals()
+    Public Sub ChangePassword_AtTheTypedHostAndItsRefusals()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Ui.WithLogin(ribbon, Sub(f)
                                  Ui.Fill(f)
@@ -76,7 +76,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J5_AnAnswerTheLoginWindowDoesNotKnowIsAFailedRequest()
+    Public Sub AnAnswerTheLoginWindowDoesNotKnowIsAFailedRequest()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Ui.LogIn(ribbon)
         Ui.GatewayHost &= "/nowhere"
@@ -92,7 +92,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J6_PurchaseOnlineAndTheWebsiteLinkHandTheGatewaysPagesToTheBrowser()
+    Public Sub PurchaseOnlineAndTheWebsiteLinkHandTheGatewaysPagesToTheBrowser()
         Dim browser As String = IO.Path.Combine(IO.Path.GetTempPath(), "dravovo-browser-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(browser)
         Dim opened As String = IO.Path.Combine(browser, "opened.txt")
@@ -115,14 +115,14 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J7_TheSenderIDBoxShowsForAnAccountWithDynamicSenderIDs()
+    Public Sub TheSenderIDBoxShowsForAnAccountWithDynamicSenderIDs()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Dim form As frmSendSMS = Ui.LogIn(ribbon)
         Ui.Run(Sub() Assert.True(form.txtSenderID.Visible))
     End Sub
 
     <Fact>
-    Public Sub J17_SentItemsReportListsWhatTheGatewaySent()
+    Public Sub SentItemsReportListsWhatTheGatewaySent()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"}, {"Asha", "9876543210"})
         Ui.Submit(Ui.LogIn(ribbon), "Hello")
         Dim client As New BsSentItems.BSSentItemsSoapClient(New BasicHttpBinding(), New EndpointAddress("http://" & Ui.GatewayHost & "/BSSentItems.asmx"))

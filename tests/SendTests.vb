@@ -14,7 +14,7 @@ Public Class SendTests
     End Function
 
     <Fact>
-    Public Sub J8_DoubleClickInsertsAPlaceholder_BackspaceRemovesItWhole_ClearEmpties()
+    Public Sub DoubleClickInsertsAPlaceholder_BackspaceRemovesItWhole_ClearEmpties()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Run(Sub()
                    form.txtMsgText.Text = "Hi "
@@ -56,7 +56,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J10_TotalNumbersMarksInvalidOnesRedAndCountsTheValid()
+    Public Sub TotalNumbersMarksInvalidOnesRedAndCountsTheValid()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Run(Sub()
                    form.btnTotalNumbers.PerformClick()
@@ -70,7 +70,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J10_SelectedRangeCountsOnlyTheSelectedRows()
+    Public Sub SelectedRangeCountsOnlyTheSelectedRows()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Run(Sub()
                    Globals.ThisAddIn.Application.Selection = Ui.Sheet().Range("A4", "C6")
@@ -82,7 +82,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J11_PreviewFillsEachRowsPlaceholdersAndAppendsTheSignature()
+    Public Sub PreviewFillsEachRowsPlaceholdersAndAppendsTheSignature()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Dim rows As New List(Of String)
         Ui.Answers.Enqueue(New Action(Of Form)(Sub(f)
@@ -103,7 +103,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J11_APlaceholderNamingNoColumnAsksWhetherToGoOn_AnUnclosedOneStaysText()
+    Public Sub APlaceholderNamingNoColumnAsksWhetherToGoOn_AnUnclosedOneStaysText()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Answers.Enqueue(DialogResult.No)
         Ui.Run(Sub()
@@ -125,7 +125,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J12_BulkSubmitSendsTheValidNumbersAndTurnsTheirRowsGreen()
+    Public Sub BulkSubmitSendsTheValidNumbersAndTurnsTheirRowsGreen()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Submit(form, "Hello")
         Assert.Equal({"919876543210", "919812345678", "919900112233"}, Ui.Gateway.SentItems.Select(Function(i) i.Number).ToArray())
@@ -135,7 +135,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J12_FiftyOneNumbersGoInTwoRequests()
+    Public Sub FiftyOneNumbersGoInTwoRequests()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(ManyNumbers(51)))
         Ui.Submit(form, "Hello")
         Dim sends = Ui.Gateway.Requests.Where(Function(r) r.StartsWith("GET /SMS.aspx")).ToArray()
@@ -145,7 +145,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J12_ScheduledBulkSubmitForwardsTheTime()
+    Public Sub ScheduledBulkSubmitForwardsTheTime()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Run(Sub() form.chkSchedule.Checked = True)
         Ui.Submit(form, "Hello")
@@ -154,7 +154,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J12_AWrongPasswordIsReported()
+    Public Sub AWrongPasswordIsReported()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts), "demo", "wrong")
         Ui.Submit(form, "Hello")
         Assert.Equal("Authentication Failed, Please Provide Valid UserID and Password", form.lblProcessStatus.Text)
@@ -162,7 +162,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J12_AGatewayThatCannotBeReachedIsReported()
+    Public Sub AGatewayThatCannotBeReachedIsReported()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Gateway.Stop()
         Ui.Submit(form, "Hello")
@@ -171,7 +171,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J12_NotLoggedInTheLoginWindowComesFirst()
+    Public Sub NotLoggedInTheLoginWindowComesFirst()
         Dim ribbon As Ribbon1 = Ui.Start(Contacts)
         Ui.Run(Sub() ribbon.btnSendSMS.PerformClick())
         Ui.Answers.Enqueue(New Action(Of Form)(Sub(f) Ui.FillAndProceed(f)))
@@ -181,7 +181,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J13_DistinctSubmitSendsEachRowItsOwnText_ScheduledLikewise()
+    Public Sub DistinctSubmitSendsEachRowItsOwnText_ScheduledLikewise()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Run(Sub() form.chkSchedule.Checked = True)
         Ui.Submit(form, "Hi _#A#_")
@@ -192,7 +192,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J13_ARefusedRowAsksWhetherToGoOn()
+    Public Sub ARefusedRowAsksWhetherToGoOn()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts), "low", "low123")
         Ui.Answers.Enqueue(DialogResult.No)
         Ui.Submit(form, "Hi _#A#_")
@@ -202,7 +202,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J14_StopEndsARunningSubmission()
+    Public Sub StopEndsARunningSubmission()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(ManyNumbers(120)))
         Ui.Run(Sub()
                    form.chkColHeaders.Checked = True
@@ -217,7 +217,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J15_CloseSavesTheOptionsForTheNextOpening()
+    Public Sub CloseSavesTheOptionsForTheNextOpening()
         Dim ribbon As Ribbon1 = Ui.Start(Contacts)
         Dim form As frmSendSMS = Ui.LogIn(ribbon)
         Ui.Run(Sub()
@@ -242,7 +242,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub J16_OnlySixLettersPassTheSenderIDAndGoWithEachMessage()
+    Public Sub OnlySixLettersPassTheSenderIDAndGoWithEachMessage()
         Dim form As frmSendSMS = Ui.LogIn(Ui.Start(Contacts))
         Ui.Run(Sub()
                    form.txtSenderID.Text = "AB12CD"

@@ -2,14 +2,14 @@ Imports Microsoft.Win32
 
 Public Class StartTests
     <Fact>
-    Public Sub J1_TheAddInsRibbonTabShowsItsTwoButtons()
+    Public Sub TheAddInsRibbonTabShowsItsTwoButtons()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Assert.Equal("SMSPlugin", ribbon.Tabs(0).Label)
         Assert.Equal({"User Login", "Send SMS"}, ribbon.Tabs(0).Groups(0).Items.Select(Function(i) i.Label).ToArray())
     End Sub
 
     <Fact>
-    Public Sub J2_LoginIsModalAndTheSameEachClick_SendSMSIsModelessAndKept()
+    Public Sub LoginIsModalAndTheSameEachClick_SendSMSIsModelessAndKept()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Dim logins As New List(Of frmLogin)
         Ui.WithLogin(ribbon, Sub(f) logins.Add(f))
@@ -28,7 +28,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J7_SendSMSListsTheSheetsColumnsWithTheirHeaders()
+    Public Sub SendSMSListsTheSheetsColumnsWithTheirHeaders()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile", "City"}, {"Asha", "9876543210", "Pune"})
         Dim form As frmSendSMS = Ui.LogIn(ribbon, "plain", "plain123")
         Ui.Run(Sub()
@@ -41,7 +41,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J18_AHandlersFailureIsShownAndLoggedWithWhereItHappened()
+    Public Sub AHandlersFailureIsShownAndLoggedWithWhereItHappened()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         IO.File.Delete("SMSTemplate.mdb")
         Ui.LogIn(ribbon)

@@ -1,6 +1,6 @@
 Public Class TemplateTests
     <Fact>
-    Public Sub J9_SaveChooseAndDeleteATemplate_SavedOnesListedAtTheNextStart()
+    Public Sub SaveChooseAndDeleteATemplate_SavedOnesListedAtTheNextStart()
         Dim ribbon As Ribbon1 = Ui.Start({"Name", "Mobile"})
         Dim form As frmSendSMS = Ui.LogIn(ribbon)
         Ui.Answers.Enqueue("Greeting")
